@@ -278,7 +278,7 @@ Public Class mFrmMT2630
             .CntHP.mcntHP_Init()
             '**************************************
             .CntHP.mcntHP_NAME(0) = gHeaderTitle                               'ヘッダー名称
-            .CntHP.mcntHP_NAME(1) = gstrName                                    'ユーザー名
+            .CntHP.mcntHP_NAME(1) = gstrIni名称                                 'ユーザー名
             .CntHP.mcntHP_NAME(2) = gstrVER                                     'VER　
             .CntHP.mcntHP_NAME(3) = "店舗番号:"                           '
             .CntHP.mcntHP_NAME(4) = Format(gintIni店舗, "####0")         '
