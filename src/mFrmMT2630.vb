@@ -174,6 +174,9 @@ Public Class mFrmMT2630
         ' This must follow the Command() read above, because the definition conversion ends by
         ' splitting mstrCommand.
         subXml_画面定義_Read()               'xmlデータ読込
+        ' An unreadable definition file has closed the launcher, and FormClosed has released the
+        ' shared instances, so the rest of Load must not run.
+        If Me.IsDisposed Then Exit Sub
         '*************************************
         'システムマスター読込
         '*************************************
@@ -248,6 +251,8 @@ Public Class mFrmMT2630
     Private Const C_バラ As Integer = 1
 
     Private Sub FrmMT2630_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        ' Mono raises Shown even for a form that Load has closed.
+        If Me.IsDisposed Then Exit Sub
         ' The graph screen and the range dialog raise the same event into one handler, so F-key
         ' codes from either are dispatched by gFrmプリント範囲_Out. The handlers are added in Shown,
         ' which a form raises only once.
@@ -384,8 +389,10 @@ Public Class mFrmMT2630
             '                                            
             Call subCommand_処理()                            'ｺﾏﾝﾄﾞﾗｲﾝ設定
             ' ShowDialog blocks until the range dialog closes. The launcher then closes, which
-            ' ends Application.Run in Main.
+            ' ends Application.Run in Main. Mono ignores Close on a disabled form, so it is enabled
+            ' first.
             .ShowDialog()
+            Me.Enabled = True
             Me.Close()
         End With
     End Sub
@@ -466,6 +473,7 @@ Public Class mFrmMT2630
                     End If
                 End With
                 sr.Close()
+                Me.Enabled = True                                                   'Mono は無効なフォームを閉じない
                 Me.Close()
             End Try
         Else

@@ -1,0 +1,105 @@
+Imports MT2630
+Imports MT2630.ModMT2630_Main
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the launcher as the program does (Load, Shown, range dialog) on the test thread and
+''' feeds it steps from a timer, one per tick, inside whatever modal loop is open. Message boxes
+''' are closed as they appear and their texts kept in Messages.
+''' </summary>
+Public Module TestHelper
+    Public Messages As New List(Of String)
+    Public ReadOnly Property ConnectionString As String = "Host=localhost;Port=5432;Database=mt2630;Username=mt2630;Password=mt2630"
+    Private mstrIniOriginal As String
+
+    Public Function IniFile() As String
+        Return IO.Path.Combine(Application.StartupPath, "INI", "初期設定.xml")
+    End Function
+
+    Public Function DefinitionFile() As String
+        Return IO.Path.Combine(Application.StartupPath, "INI", "MT2630_時間帯別売上グラフ.xml")
+    End Function
+
+    ''' <summary>Fresh shared instances and tables, the shipped settings file and no definition file</summary>
+    Public Sub ResetProgram()
+        Dim strBin As String = IO.Path.GetDirectoryName(New Uri(GetType(mFrmMT2630).Assembly.CodeBase).LocalPath)
+        Console.WriteLine("StartupPath=" & Application.StartupPath & " bin=" & strBin)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(IniFile()))
+        If mstrIniOriginal Is Nothing Then mstrIniOriginal = IO.File.ReadAllText(IO.Path.Combine(strBin, "INI", "初期設定.xml"), Text.Encoding.GetEncoding("Shift_JIS"))
+        IO.File.WriteAllText(IniFile(), mstrIniOriginal, Text.Encoding.GetEncoding("Shift_JIS"))
+        If IO.File.Exists(DefinitionFile()) Then IO.File.Delete(DefinitionFile())
+        mcnnMate = New Npgsql.NpgsqlConnection
+        gobjCommDB = New clsCommDB : gobjTenpo = New clsTenpo : gobjDbnri = New clsDbnri : gobjBunri = New clsBunri
+        gobjBumon = New clsBumon : gobjTanto = New clsTanto : gobjSystm = New clsSystm : gobjSiire = New clsSiire
+        gobjMaker = New clsMaker : gobjClass = New clsClass : gobjSyohn = New clsSyohn : gobjKmf = New clsKmf
+        gobjRegmf = New clsRegmf : gobjSname = New clsSname : gobj日付管理 = New cls日付管理
+        gFrmMs_Get = New FrmMs_Get : gFrm集計明細 = New Frm集計明細 : gFrmプリント範囲 = New Frmプリント範囲 : gFrmグラフ = New FrmMT2630_グラフ
+        gdtbMain = New DataTable : gdtb数量 = New DataTable : gdtb金額 = New DataTable
+        gdtb粗利額 = New DataTable : gdtb粗利率 = New DataTable : gdtbSname = New DataTable
+        ReDim gudtCommandData(5)
+        gstrPrinterNm = ""
+        Messages.Clear()
+    End Sub
+
+    Public Sub Sql(ByVal strSQL As String)
+        Using cnn As New Npgsql.NpgsqlConnection(ConnectionString)
+            cnn.Open()
+            Using cmd As New Npgsql.NpgsqlCommand(strSQL, cnn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>Sales rows: (date yyyyMMdd, store, slot, quantity, sales, gross profit)</summary>
+    Public Sub Sales(ByVal ParamArray rows()() As Decimal)
+        Sql("DELETE FROM urtzm")
+        For Each r As Decimal() In rows
+            Sql(String.Format("INSERT INTO urtzm (kaisya, hiduke, tenpo, tzone, kosu, urkei, sori) VALUES (1, {0}, {1}, {2}, {3}, {4}, {5})", r(0), r(1), r(2), r(3), r(4), r(5)))
+        Next
+    End Sub
+
+    Private Sub subMessageBox_Close()
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If frm.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(CStr(frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)))
+                frm.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Starts the launcher and runs the steps once its range dialog is up; the last step should end
+    ''' the program (F1). beforeShown runs after the launcher's Load, as a command line would be read.
+    ''' </summary>
+    Public Function Run(ByVal steps As IEnumerable(Of Action), Optional ByVal beforeShown As Action = Nothing) As mFrmMT2630
+        Dim queue As New Queue(Of Action)(steps)
+        Dim frm As New mFrmMT2630
+        If beforeShown IsNot Nothing Then AddHandler frm.Load, Sub() beforeShown()
+        Dim intTicks As Integer = 0
+        Dim tmr As New Timer With {.Interval = 60}
+        AddHandler tmr.Tick, Sub()
+                                 intTicks += 1
+                                 subMessageBox_Close()
+                                 If intTicks > 1000 Then                     'stuck: close everything
+                                     tmr.Stop()
+                                     For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToArray()
+                                         f.Close()
+                                     Next
+                                 ElseIf queue.Count > 0 And gFrmプリント範囲 IsNot Nothing AndAlso gFrmプリント範囲.Visible Then
+                                     Try
+                                         queue.Dequeue()()
+                                     Catch ex As Exception
+                                         IO.File.AppendAllText("/tmp/t.log", ex.ToString() & vbLf)
+                                     End Try
+                                 End If
+                             End Sub
+        tmr.Start()
+        Application.Run(frm)
+        tmr.Stop()
+        tmr.Dispose()
+        Assert.True(intTicks <= 1500, "the program did not end")
+        Return frm
+    End Function
+
+End Module
