@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Starts PostgreSQL on this machine if it is not running, creates the role and database that
-# src/INI/初期設定.xml names (mt2630/mt2630 on localhost), and loads db/mt2630.sql.
+# src/INI/MT2630_Config.xml names (mt2630/mt2630 on localhost), and loads db/mt2630.sql.
 set -eu
 here=$(cd "$(dirname "$0")" && pwd)
 if ! pg_isready -q -h localhost; then

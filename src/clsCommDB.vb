@@ -1,11 +1,11 @@
 '******************************************************************************
 '処 理 名：共通クラス
-'処理説明：初期設定ファイル（INI\初期設定.xml、Shift_JIS）の読込・書戻し、データベース
+'処理説明：初期設定ファイル（INI\MT2630_Config.xml、Shift_JIS）の読込・書戻し、データベース
 '        ：接続、システム日付、メッセージ、ログ、書出しファイルの選択を受け持つ
 '******************************************************************************
 Public Class clsCommDB
     Public mstrPATH As String = ""                                  '実行フォルダー
-    Public mstrIni_File As String = "INI\初期設定.xml"              '初期設定ファイル
+    Public mstrIni_File As String = "INI\MT2630_Config.xml"              '初期設定ファイル
     Public Xml初期設定 As XmlIniData                                '初期設定データ
     Public mcnnMate As Npgsql.NpgsqlConnection
     Public mintSYSDATE As Integer                                   'yyyyMMdd

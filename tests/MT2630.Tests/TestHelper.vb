@@ -14,7 +14,7 @@ Public Module TestHelper
     Private mstrIniOriginal As String
 
     Public Function IniFile() As String
-        Return IO.Path.Combine(Application.StartupPath, "INI", "初期設定.xml")
+        Return IO.Path.Combine(Application.StartupPath, "INI", "MT2630_Config.xml")
     End Function
 
     Public Function DefinitionFile() As String
@@ -26,7 +26,7 @@ Public Module TestHelper
         Dim strBin As String = IO.Path.GetDirectoryName(New Uri(GetType(mFrmMT2630).Assembly.CodeBase).LocalPath)
         Console.WriteLine("StartupPath=" & Application.StartupPath & " bin=" & strBin)
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(IniFile()))
-        If mstrIniOriginal Is Nothing Then mstrIniOriginal = IO.File.ReadAllText(IO.Path.Combine(strBin, "INI", "初期設定.xml"), Text.Encoding.GetEncoding("Shift_JIS"))
+        If mstrIniOriginal Is Nothing Then mstrIniOriginal = IO.File.ReadAllText(IO.Path.Combine(strBin, "INI", "MT2630_Config.xml"), Text.Encoding.GetEncoding("Shift_JIS"))
         IO.File.WriteAllText(IniFile(), mstrIniOriginal, Text.Encoding.GetEncoding("Shift_JIS"))
         If IO.File.Exists(DefinitionFile()) Then IO.File.Delete(DefinitionFile())
         mcnnMate = New Npgsql.NpgsqlConnection
