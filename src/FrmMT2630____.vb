@@ -28,6 +28,7 @@ Public Class FrmMT2630_グラフ
     Private mintX_Line_4 As Integer
 
     Private FKey(24) As Boolean
+    Private mblnShown As Boolean
 
     '印刷起動
     Public Event Frmプリント範囲_Out(ByVal e As Integer)
@@ -46,10 +47,13 @@ Public Class FrmMT2630_グラフ
         ' TabCon_Draw can paint anything.
         TabCon.DrawMode = TabDrawMode.OwnerDrawFixed
         AddHandler TabCon.DrawItem, New DrawItemEventHandler(AddressOf TabCon_Draw)
+        ' Mono raises Shown only on the first ShowDialog, so later showings are set up from here.
+        If mblnShown And Type.GetType("Mono.Runtime") IsNot Nothing Then FrmMT2630_グラフ_Shown(sender, e)
     End Sub
 
 
     Private Sub FrmMT2630_グラフ_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+        mblnShown = True
 
         'ファンクションキーをすべて非表示にする
 

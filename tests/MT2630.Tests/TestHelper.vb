@@ -24,7 +24,6 @@ Public Module TestHelper
     ''' <summary>Fresh shared instances and tables, the shipped settings file and no definition file</summary>
     Public Sub ResetProgram()
         Dim strBin As String = IO.Path.GetDirectoryName(New Uri(GetType(mFrmMT2630).Assembly.CodeBase).LocalPath)
-        Console.WriteLine("StartupPath=" & Application.StartupPath & " bin=" & strBin)
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(IniFile()))
         If mstrIniOriginal Is Nothing Then mstrIniOriginal = IO.File.ReadAllText(IO.Path.Combine(strBin, "INI", "MT2630_Config.xml"), Text.Encoding.GetEncoding("Shift_JIS"))
         IO.File.WriteAllText(IniFile(), mstrIniOriginal, Text.Encoding.GetEncoding("Shift_JIS"))
@@ -37,9 +36,10 @@ Public Module TestHelper
         gFrmMs_Get = New FrmMs_Get : gFrm集計明細 = New Frm集計明細 : gFrmプリント範囲 = New Frmプリント範囲 : gFrmグラフ = New FrmMT2630_グラフ
         gdtbMain = New DataTable : gdtb数量 = New DataTable : gdtb金額 = New DataTable
         gdtb粗利額 = New DataTable : gdtb粗利率 = New DataTable : gdtbSname = New DataTable
-        ReDim gudtCommandData(5)
+        ReDim gudtCommandData(5) : ReDim gudt項目Data(15) : ReDim gudtチェックボックス項目Data(2) : ReDim gudtラジオボックス項目Data(2)
         gstrPrinterNm = ""
         Messages.Clear()
+        Dialogs.Clear()
     End Sub
 
     Public Sub Sql(ByVal strSQL As String)
@@ -59,14 +59,40 @@ Public Module TestHelper
         Next
     End Sub
 
-    Private Sub subMessageBox_Close()
+    ' Message boxes are closed and kept; other dialogs the program opens (file, preview) are
+    ' accepted where they have an accept button, else closed. Returns True while the program is busy.
+    Private Function fncDialogs_Answer() As Boolean
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If frm.Visible = False Then Continue For
             If frm.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)))
                 frm.Close()
+            ElseIf TypeOf frm Is Frm集計明細 Or TypeOf frm Is mFrmRptPrint Then
+                Return True
+            ElseIf frm.GetType().Assembly IsNot GetType(mFrmMT2630).Assembly Then
+                Dialogs.Add(frm.Text)
+                If frm.AcceptButton IsNot Nothing Then CType(frm.AcceptButton, Button).PerformClick() Else frm.Close()
             End If
         Next
-    End Sub
+        Return False
+    End Function
+
+    Public Dialogs As New List(Of String)
+
+    Public Function Chart(ByVal intNo As Integer) As AxMSChart20Lib.AxMSChart
+        Return CType(GetType(FrmMT2630_グラフ).GetField("_MSChart" & intNo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(gFrmグラフ), AxMSChart20Lib.AxMSChart)
+    End Function
+
+    ''' <summary>The chart's row labels, in order</summary>
+    Public Function Labels(ByVal intNo As Integer) As String()
+        Dim ch As AxMSChart20Lib.AxMSChart = Chart(intNo)
+        Return Enumerable.Range(1, ch.RowCount).Select(Function(r) ch.DataGrid.RowLabel(r, 1)).ToArray()
+    End Function
+
+    ''' <summary>TZONE, DATA, Z_DATA and RITU of each row, as text</summary>
+    Public Function Rows(ByVal dtb As DataTable) As String()
+        Return dtb.Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0}:{1:0.###}/{2:0.###}/{3:0.###}", r("TZONE"), r("DATA"), r("Z_DATA"), r("RITU"))).ToArray()
+    End Function
 
     ''' <summary>
     ''' Starts the launcher and runs the steps once its range dialog is up; the last step should end
@@ -77,20 +103,23 @@ Public Module TestHelper
         Dim frm As New mFrmMT2630
         If beforeShown IsNot Nothing Then AddHandler frm.Load, Sub() beforeShown()
         Dim intTicks As Integer = 0
+        Dim exStep As Exception = Nothing
         Dim tmr As New Timer With {.Interval = 60}
         AddHandler tmr.Tick, Sub()
                                  intTicks += 1
-                                 subMessageBox_Close()
-                                 If intTicks > 1000 Then                     'stuck: close everything
+                                 IO.File.AppendAllText("/tmp/t.log", intTicks & " q=" & queue.Count & " forms=" & String.Join(";", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name & ":" & f.Visible)) & vbLf)
+                                 Dim blnBusy As Boolean = fncDialogs_Answer()
+                                 If intTicks > 1500 Then                     'stuck: close everything
                                      tmr.Stop()
                                      For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToArray()
                                          f.Close()
                                      Next
-                                 ElseIf queue.Count > 0 And gFrmプリント範囲 IsNot Nothing AndAlso gFrmプリント範囲.Visible Then
+                                 ElseIf queue.Count > 0 And Not blnBusy And gFrmプリント範囲 IsNot Nothing AndAlso gFrmプリント範囲.Visible Then
                                      Try
                                          queue.Dequeue()()
-                                     Catch ex As Exception
-                                         IO.File.AppendAllText("/tmp/t.log", ex.ToString() & vbLf)
+                                     Catch ex As Exception                        'fail fast, reported after the run
+                                         exStep = ex
+                                         intTicks = 1500
                                      End Try
                                  End If
                              End Sub
@@ -98,6 +127,7 @@ Public Module TestHelper
         Application.Run(frm)
         tmr.Stop()
         tmr.Dispose()
+        If exStep IsNot Nothing Then Throw New Exception("a step failed", exStep)
         Assert.True(intTicks <= 1500, "the program did not end")
         Return frm
     End Function
