@@ -45,11 +45,11 @@ Public Class RangeDialogTests
                  Dlg.txt店舗From.Text = "1"
                  Dlg.CntFP.cntFkey_Down_Chk(12)
              End Sub,
-             Sub()
-                 blnGraph = gFrmグラフ.Visible
-                 Assert.False(Dlg.mblnERR_On)
-                 gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
-             End Sub,
+             OnGraph(Sub()
+                         blnGraph = gFrmグラフ.Visible
+                         Assert.False(Dlg.mblnERR_On)
+                         gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
+                     End Sub),
              Sub() Dlg.CntFP.cntFkey_Down_Chk(1)})
         Assert.Equal("項目エラーです！", strMsg)
         Assert.True(blnErr)

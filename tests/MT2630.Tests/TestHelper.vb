@@ -78,6 +78,19 @@ Public Module TestHelper
     End Function
 
     Public Dialogs As New List(Of String)
+    Private mGraphSteps As New HashSet(Of Action)
+
+    ''' <summary>A step to run on the graph once it is up (others run on the range dialog when no step is under way)</summary>
+    Public Function OnGraph(ByVal act As Action) As Action
+        mGraphSteps.Add(act)
+        Return act
+    End Function
+
+    Private Function fncReady(ByVal stepNext As Action, ByVal intRunning As Integer) As Boolean
+        If gFrmプリント範囲 Is Nothing OrElse Not gFrmプリント範囲.Visible Then Return False
+        If mGraphSteps.Contains(stepNext) Then Return gFrmグラフ.Visible
+        Return intRunning = 0 And Not gFrmグラフ.Visible
+    End Function
 
     Public Function Chart(ByVal intNo As Integer) As AxMSChart20Lib.AxMSChart
         Return CType(GetType(FrmMT2630_グラフ).GetField("_MSChart" & intNo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(gFrmグラフ), AxMSChart20Lib.AxMSChart)
@@ -104,23 +117,36 @@ Public Module TestHelper
         If beforeShown IsNot Nothing Then AddHandler frm.Load, Sub() beforeShown()
         Dim intTicks As Integer = 0
         Dim exStep As Exception = Nothing
+        Dim blnPending As Boolean = False
+        Dim intRunning As Integer = 0
         Dim tmr As New Timer With {.Interval = 60}
         AddHandler tmr.Tick, Sub()
                                  intTicks += 1
-                                 IO.File.AppendAllText("/tmp/t.log", intTicks & " q=" & queue.Count & " forms=" & String.Join(";", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name & ":" & f.Visible)) & vbLf)
                                  Dim blnBusy As Boolean = fncDialogs_Answer()
                                  If intTicks > 1500 Then                     'stuck: close everything
                                      tmr.Stop()
                                      For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToArray()
                                          f.Close()
                                      Next
-                                 ElseIf queue.Count > 0 And Not blnBusy And gFrmプリント範囲 IsNot Nothing AndAlso gFrmプリント範囲.Visible Then
-                                     Try
-                                         queue.Dequeue()()
-                                     Catch ex As Exception                        'fail fast, reported after the run
-                                         exStep = ex
-                                         intTicks = 1500
-                                     End Try
+                                 ElseIf queue.Count > 0 AndAlso Not blnBusy And Not blnPending AndAlso fncReady(queue.Peek(), intRunning) Then
+                                     ' Mono fires no tick while one is running, so a step that opens a
+                                     ' modal form runs from the message loop, not from this tick.
+                                     Dim stepNext As Action = queue.Dequeue()
+                                     blnPending = True
+                                     gFrmプリント範囲.BeginInvoke(New MethodInvoker(Sub()
+                                                                                    blnPending = False
+                                                                                    'no window manager under Xvfb: the top form is made active as a desktop would
+                                                                                    Application.OpenForms.Cast(Of Form).Last(Function(f) f.Visible).Activate()
+                                                                                    intRunning += 1
+                                                                                    Try
+                                                                                        stepNext()
+                                                                                    Catch ex As Exception   'fail fast, reported after the run
+                                                                                        exStep = ex
+                                                                                        intTicks = 1500
+                                                                                    Finally
+                                                                                        intRunning -= 1
+                                                                                    End Try
+                                                                                End Sub))
                                  End If
                              End Sub
         tmr.Start()
