@@ -61,7 +61,7 @@ Public Class cls日付管理
         mintStart年日付 = fncInt(fnc締日(dteYear.AddMonths(-1)).AddDays(1))
         mintEnd年日付 = fncInt(fnc締日(dteYear.AddMonths(11)))
         '四半期の最初の締月
-        Dim dteQuarter As Date = dteYear.AddMonths(((dteMonth.Month - mint期首 + 12) Mod 12) \ 3 * 3)
+        Dim dteQuarter As Date = dteYear.AddMonths((((dteMonth.Month - mint期首 + 12) Mod 12) \ 3) * 3)
         mintStart４半日付 = fncInt(fnc締日(dteQuarter.AddMonths(-1)).AddDays(1))
         mintEnd４半日付 = fncInt(fnc締日(dteQuarter.AddMonths(2)))
     End Sub
