@@ -88,7 +88,7 @@ Public Module TestHelper
 
     Private Function fncReady(ByVal stepNext As Action, ByVal intRunning As Integer) As Boolean
         If gFrmプリント範囲 Is Nothing OrElse Not gFrmプリント範囲.Visible Then Return False
-        If mGraphSteps.Contains(stepNext) Then Return gFrmグラフ.Visible
+        If mGraphSteps.Contains(stepNext) Then Return gFrmグラフ.Visible And intRunning = 1  'under the F12 step only
         Return intRunning = 0 And Not gFrmグラフ.Visible
     End Function
 
