@@ -61,4 +61,23 @@ Public Class PrintTests
         Assert.Equal("PDF", gstrPrinterNm)
         Assert.Contains("<Xmlプリンター>PDF</Xmlプリンター>", IO.File.ReadAllText(DefinitionFile(), Text.Encoding.GetEncoding("Shift_JIS")))
     End Sub
+
+    <Fact>
+    Public Sub SaveStep_FolderThatCannotBeWritten_IsStatus2()
+        Dim intStatus As Integer = -1, strFile As String = ""
+        Run({Sub()
+                 With gobjCommDB
+                     .mstrCSV_Write_Path = "/proc"
+                     .mstrCSV_Write_Name = "MT2630_test"
+                     .mstrCSV_Write_Filter = "PDFファイル(*.pdf)|*.PDF"
+                     .mstrCSV_Write_Filter_Chk = ".PDF"
+                     .pfcCSV_Write_Main()
+                     intStatus = .mintCSV_Write_Status
+                     strFile = .mstrCSV_Write_File_Name
+                 End With
+             End Sub,
+             Sub() gFrmプリント範囲.CntFP.cntFkey_Down_Chk(1)})
+        Assert.Equal("/proc/MT2630_test.PDF", strFile)
+        Assert.Equal(2, intStatus)
+    End Sub
 End Class
