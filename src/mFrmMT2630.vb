@@ -1402,7 +1402,8 @@ Public Class mFrmMT2630
         Dim picture As System.Windows.Forms.IDataObject
         picture = System.Windows.Forms.Clipboard.GetDataObject()
         ' クリップボードにイメージがあるか
-        If picture.GetDataPresent(System.Windows.Forms.DataFormats.Bitmap) Then
+        ' GetDataObject returns Nothing when the clipboard holds no data, as under Mono.
+        If picture IsNot Nothing AndAlso picture.GetDataPresent(System.Windows.Forms.DataFormats.Bitmap) Then
             ' イメージを取得
             Dim bmp As Bitmap
             bmp = picture.GetData(System.Windows.Forms.DataFormats.Bitmap)
