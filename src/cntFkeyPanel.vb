@@ -63,7 +63,7 @@ Namespace cntFkeyPanel
                 Case 1
                     For intI As Integer = 1 To 24
                         With mbtnKey(intI)
-                            .Text = mcntFPstrL_NAME(intI) & vbLf & mcntFPstrB_NAME(intI)
+                            .Text = mcntFPstrL_NAME(intI).Trim & " " & mcntFPstrB_NAME(intI)
                             .BackColor = mcntFPcolBColor(intI)
                             .ForeColor = mcntFPcolFColor(intI)
                             .Visible = mcntFPintF_FUNC(intI)
