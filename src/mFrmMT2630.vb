@@ -1397,26 +1397,30 @@ Public Class mFrmMT2630
         ' クリップボードに画面イメージをコピー
         SendKeys.SendWait("%{PRTSC}")
         ' Alt+PrintScreen copies the active window to the clipboard, and SendWait returns after
-        ' the keys are processed. If no bitmap arrives, nothing is saved and any earlier
-        ' ScreenImage.bmp stays.
+        ' the keys are processed.
         Dim picture As System.Windows.Forms.IDataObject
         picture = System.Windows.Forms.Clipboard.GetDataObject()
+        Dim bmp As Bitmap
         ' クリップボードにイメージがあるか
         ' GetDataObject returns Nothing when the clipboard holds no data, as under Mono.
         If picture IsNot Nothing AndAlso picture.GetDataPresent(System.Windows.Forms.DataFormats.Bitmap) Then
             ' イメージを取得
-            Dim bmp As Bitmap
             bmp = picture.GetData(System.Windows.Forms.DataFormats.Bitmap)
-            ' ファイル保存
-            If gobjCommDB.gintSYS_TYPE = 0 Then
-                ' A relative path resolves against the current directory, and the file is
-                ' overwritten each time.
-                bmp.Save("ScreenImage.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
-            Else
-                ' The per-user folder is not created here, so Bitmap.Save fails if it does not
-                ' exist.
-                bmp.Save("LOCALUSER\" & gobjCommDB.gstrUSER_ID & "\ScreenImage.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
-            End If
+        Else
+            ' Stand-in for the shell's part, which nothing does under Mono: the graph screen, the
+            ' only one that offers F5 to F7, is copied from the screen.
+            bmp = New Bitmap(gFrmグラフ.Width, gFrmグラフ.Height)
+            Graphics.FromImage(bmp).CopyFromScreen(gFrmグラフ.Location, Point.Empty, gFrmグラフ.Size)
+        End If
+        ' ファイル保存
+        If gobjCommDB.gintSYS_TYPE = 0 Then
+            ' A relative path resolves against the current directory, and the file is
+            ' overwritten each time.
+            bmp.Save("ScreenImage.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+        Else
+            ' The per-user folder is not created here, so Bitmap.Save fails if it does not
+            ' exist.
+            bmp.Save("LOCALUSER\" & gobjCommDB.gstrUSER_ID & "\ScreenImage.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
         End If
     End Sub
 #End Region

@@ -4,12 +4,8 @@ Imports MT2630.ModMT2630_Main
 Public Class PrintTests
     Public Sub New()
         ResetProgram()
-        Using bmp As New Bitmap(300, 200)
-            Using g As Graphics = Graphics.FromImage(bmp)
-                g.Clear(Color.Blue)
-            End Using
-            bmp.Save("ScreenImage.bmp", Drawing.Imaging.ImageFormat.Bmp)
-        End Using
+        Sales({20260610, 1, 10, 5, 12000, 3000})
+        If IO.File.Exists("ScreenImage.bmp") Then IO.File.Delete("ScreenImage.bmp")
     End Sub
 
     Private Function fncShell(ByVal strCommand As String) As String
@@ -21,30 +17,49 @@ Public Class PrintTests
         End Using
     End Function
 
-    <Fact>
-    Public Sub Type3_WritesOnePagePdfHoldingTheImage()
-        Dim strFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "MT2630_test.pdf")
-        If IO.File.Exists(strFile) Then IO.File.Delete(strFile)
-        gintPrintType = 3
-        gobjCommDB.mstrCSV_Write_File_Name = strFile
-        Using frm As New mFrmRptPrint
-            frm.ShowDialog()
+    ' F12 with 月次 on 2026/06/10, the key on the graph's panel, then back and F1; ScreenImage.bmp has the
+    ' graph's size. Returns the file the save step chose.
+    Private Function fncGraphKey(ByVal intKey As Integer) As String
+        Dim szGraph As Size, strFile As String = ""
+        Run({Sub()
+                 gFrmプリント範囲.rbn2_3.Checked = True
+                 gFrmプリント範囲.txt日付From.Text = "2026/06/10"
+                 gFrmプリント範囲.CntFP.cntFkey_Down_Chk(12)
+             End Sub,
+             OnGraph(Sub()
+                         szGraph = gFrmグラフ.Size
+                         gFrmグラフ.CntFP.cntFkey_Down_Chk(intKey)
+                         strFile = gobjCommDB.mstrCSV_Write_File_Name
+                     End Sub),
+             OnGraph(Sub() gFrmグラフ.CntFP.cntFkey_Down_Chk(1)),
+             Sub() gFrmプリント範囲.CntFP.cntFkey_Down_Chk(1)})
+        Using bmp As New Bitmap("ScreenImage.bmp")
+            Assert.Equal(szGraph, bmp.Size)
         End Using
+        Return strFile
+    End Function
+
+    <Fact>
+    Public Sub F7_WritesOnePagePdfHoldingTheGraphScreen()
+        For Each strOld As String In IO.Directory.GetFiles("/tmp", "*_MT2630.PDF")  'the settings' PDF folder; no overwrite question
+            IO.File.Delete(strOld)
+        Next
+        Dim strFile As String = fncGraphKey(7)
+        Assert.True(IO.File.Exists(strFile), "no PDF was written")
         Dim strPdf As String = Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(strFile))
         Assert.StartsWith("%PDF", strPdf)
         Assert.Equal(1, Text.RegularExpressions.Regex.Matches(strPdf, "/Type\s*/Page\b").Count)
         Assert.Matches("/Subtype\s*/Image", strPdf)
+        Assert.Empty(Messages)
     End Sub
 
     <Fact>
-    Public Sub Type2_SendsAJobToTheDefaultPrinter()
+    Public Sub F6_SendsTheGraphScreenToTheDefaultPrinter()
         Dim intBefore As Integer = fncShell("lpstat -W all -o | wc -l").Trim()
-        gintPrintType = 2
-        Using frm As New mFrmRptPrint
-            frm.ShowDialog()
-        End Using
+        fncGraphKey(6)
         Dim intAfter As Integer = fncShell("sleep 2; lpstat -W all -o | wc -l").Trim()
         Assert.True(intAfter > intBefore, "no job reached the printer")
+        Assert.Empty(Messages)
     End Sub
 
     <Fact>
