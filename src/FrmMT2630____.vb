@@ -28,7 +28,7 @@ Public Class FrmMT2630_グラフ
     Private mintX_Line_4 As Integer
 
     Private FKey(24) As Boolean
-    Private mblnShown As Boolean
+    Private mblnShown As Boolean                                                'Mono: this showing is set up
 
     '印刷起動
     Public Event Frmプリント範囲_Out(ByVal e As Integer)
@@ -47,13 +47,16 @@ Public Class FrmMT2630_グラフ
         ' TabCon_Draw can paint anything.
         TabCon.DrawMode = TabDrawMode.OwnerDrawFixed
         AddHandler TabCon.DrawItem, New DrawItemEventHandler(AddressOf TabCon_Draw)
-        ' Mono raises Shown only on the first ShowDialog, so later showings are set up from here.
-        If mblnShown And Type.GetType("Mono.Runtime") IsNot Nothing Then FrmMT2630_グラフ_Shown(sender, e)
+        ' Mono does not raise Shown on every later ShowDialog, so under Mono Load posts the set-up
+        ' as well, and whichever of the two comes first runs it, once per showing.
+        mblnShown = False
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then BeginInvoke(New EventHandler(AddressOf FrmMT2630_グラフ_Shown), sender, e)
     End Sub
 
 
     Private Sub FrmMT2630_グラフ_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
-        mblnShown = True
+        If mblnShown Then Exit Sub
+        mblnShown = Type.GetType("Mono.Runtime") IsNot Nothing                  '.NET: every Shown, as before
 
         'ファンクションキーをすべて非表示にする
 

@@ -86,8 +86,11 @@ Public Class GraphTests
     End Sub
 
     <Fact>
-    Public Sub SecondRun_ShowsThatRunsData()
+    Public Sub LaterRuns_ShowThatRunsData_SetUpOncePerShowing()
         Dim strFirst() As String = Nothing, strSecond() As String = Nothing, strKikan As String = ""
+        Dim strLog As String = IO.Path.Combine("/tmp", "MT2630_" & Format(Now, "yyyyMMdd") & ".log")
+        Dim fncSetUps As Func(Of Integer) = Function() If(IO.File.Exists(strLog), IO.File.ReadAllLines(strLog, Text.Encoding.GetEncoding("Shift_JIS")).Count(Function(l) l.Contains(",FrmMT2630_グラフ,")), 0)
+        Dim intBefore As Integer = fncSetUps(), intSetUps As New List(Of Integer)
         Run({Sub()
                  gFrmプリント範囲.rbn2_1.Checked = True
                  gFrmプリント範囲.rbn1_2.Checked = True
@@ -96,6 +99,8 @@ Public Class GraphTests
              End Sub,
              OnGraph(Sub()
                          strFirst = Labels(2)
+                         gFrmグラフ.CntFP.cntFkey_Down_Chk(5)
+                         intSetUps.Add(fncSetUps() - intBefore)
                          gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
                      End Sub),
              Sub()
@@ -105,11 +110,19 @@ Public Class GraphTests
              OnGraph(Sub()
                          strSecond = Labels(2)
                          strKikan = gFrmグラフ.lblKikan.Text
+                         intSetUps.Add(fncSetUps() - intBefore)
+                         gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
+                     End Sub),
+             Sub() gFrmプリント範囲.CntFP.cntFkey_Down_Chk(12),
+             OnGraph(Sub()
+                         intSetUps.Add(fncSetUps() - intBefore)
                          gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
                      End Sub),
              Sub() gFrmプリント範囲.CntFP.cntFkey_Down_Chk(1)})
         Assert.Equal({"10-11"}, strFirst)
         Assert.Equal({"9-10", "10-11", "12-13"}, strSecond)
         Assert.Equal("月　次", strKikan)
+        Assert.Equal({1, 2, 3}, intSetUps)
+        Assert.Equal(3, fncSetUps() - intBefore)
     End Sub
 End Class

@@ -62,19 +62,20 @@ Public Module TestHelper
     ' Message boxes are closed and kept; other dialogs the program opens (file, preview) are
     ' accepted where they have an accept button, else closed. Returns True while the program is busy.
     Private Function fncDialogs_Answer() As Boolean
+        Dim blnBusy As Boolean = False
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If frm.Visible = False Then Continue For
             If frm.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)))
                 frm.Close()
             ElseIf TypeOf frm Is Frm集計明細 Or TypeOf frm Is mFrmRptPrint Then
-                Return True
+                blnBusy = True                                              'a preview above it is still answered
             ElseIf frm.GetType().Assembly IsNot GetType(mFrmMT2630).Assembly Then
                 Dialogs.Add(frm.Text)
                 If frm.AcceptButton IsNot Nothing Then CType(frm.AcceptButton, Button).PerformClick() Else frm.Close()
             End If
         Next
-        Return False
+        Return blnBusy
     End Function
 
     Public Dialogs As New List(Of String)
