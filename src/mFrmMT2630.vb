@@ -1410,7 +1410,9 @@ Public Class mFrmMT2630
             ' Stand-in for the shell's part, which nothing does under Mono: the graph screen, the
             ' only one that offers F5 to F7, is copied from the screen.
             bmp = New Bitmap(gFrmグラフ.Width, gFrmグラフ.Height)
-            Graphics.FromImage(bmp).CopyFromScreen(gFrmグラフ.Location, Point.Empty, gFrmグラフ.Size)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.CopyFromScreen(gFrmグラフ.Location, Point.Empty, gFrmグラフ.Size)
+            End Using
         End If
         ' ファイル保存
         If gobjCommDB.gintSYS_TYPE = 0 Then
