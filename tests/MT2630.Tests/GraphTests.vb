@@ -8,24 +8,6 @@ Public Class GraphTests
               {20260611, 1, 9, 1, 15000, 100}, {20250611, 1, 9, 1, 30000, 100})
     End Sub
 
-    ' F12 with the period option and date, the steps on the graph, then back and F1
-    Private Sub subGraph(ByVal intOption As Integer, ByVal blnAll As Boolean, ByVal ParamArray steps() As Action)
-        Dim lst As New List(Of Action) From {
-            Sub()
-                Dim rbn() As RadioButton = {gFrmプリント範囲.rbn2_1, gFrmプリント範囲.rbn2_2, gFrmプリント範囲.rbn2_3, gFrmプリント範囲.rbn2_4, gFrmプリント範囲.rbn2_5, gFrmプリント範囲.rbn2_6}
-                rbn(intOption - 1).Checked = True
-                gFrmプリント範囲.rbn1_1.Checked = blnAll
-                gFrmプリント範囲.rbn1_2.Checked = Not blnAll
-                gFrmプリント範囲.txt日付From.Text = "2026/06/10"
-                gFrmプリント範囲.txt日付To.Text = "2026/06/30"
-                gFrmプリント範囲.CntFP.cntFkey_Down_Chk(12)
-            End Sub}
-        lst.AddRange(steps.Select(Function(s) OnGraph(s)))
-        lst.Add(OnGraph(Sub() gFrmグラフ.CntFP.cntFkey_Down_Chk(1)))
-        lst.Add(Sub() gFrmプリント範囲.CntFP.cntFkey_Down_Chk(1))
-        Run(lst)
-    End Sub
-
     <Fact>
     Public Sub Opening_SalesTabWithEveryRow_SortButtonsReorder()
         Dim intTab As Integer, strOrders As New List(Of String()), colRed As New List(Of Color)

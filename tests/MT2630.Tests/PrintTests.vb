@@ -17,22 +17,15 @@ Public Class PrintTests
         End Using
     End Function
 
-    ' F12 with 月次 on 2026/06/10, the key on the graph's panel, then back and F1; ScreenImage.bmp has the
-    ' graph's size. Returns the file the save step chose.
+    ' F12 with 月次 on 2026/06/10 and the key on the graph's panel; ScreenImage.bmp has the graph's size.
+    ' Returns the file the save step chose.
     Private Function fncGraphKey(ByVal intKey As Integer) As String
         Dim szGraph As Size, strFile As String = ""
-        Run({Sub()
-                 gFrmプリント範囲.rbn2_3.Checked = True
-                 gFrmプリント範囲.txt日付From.Text = "2026/06/10"
-                 gFrmプリント範囲.CntFP.cntFkey_Down_Chk(12)
-             End Sub,
-             OnGraph(Sub()
-                         szGraph = gFrmグラフ.Size
-                         gFrmグラフ.CntFP.cntFkey_Down_Chk(intKey)
-                         strFile = gobjCommDB.mstrCSV_Write_File_Name
-                     End Sub),
-             OnGraph(Sub() gFrmグラフ.CntFP.cntFkey_Down_Chk(1)),
-             Sub() gFrmプリント範囲.CntFP.cntFkey_Down_Chk(1)})
+        subGraph(3, True, Sub()
+                              szGraph = gFrmグラフ.Size
+                              gFrmグラフ.CntFP.cntFkey_Down_Chk(intKey)
+                              strFile = gobjCommDB.mstrCSV_Write_File_Name
+                          End Sub)
         Using bmp As New Bitmap("ScreenImage.bmp")
             Assert.Equal(szGraph, bmp.Size)
         End Using

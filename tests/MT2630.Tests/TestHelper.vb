@@ -87,6 +87,24 @@ Public Module TestHelper
         Return act
     End Function
 
+    ' F12 with the period option and date, the steps on the graph, then back and F1
+    Public Sub subGraph(ByVal intOption As Integer, ByVal blnAll As Boolean, ByVal ParamArray steps() As Action)
+        Dim lst As New List(Of Action) From {
+            Sub()
+                Dim rbn() As RadioButton = {gFrmプリント範囲.rbn2_1, gFrmプリント範囲.rbn2_2, gFrmプリント範囲.rbn2_3, gFrmプリント範囲.rbn2_4, gFrmプリント範囲.rbn2_5, gFrmプリント範囲.rbn2_6}
+                rbn(intOption - 1).Checked = True
+                gFrmプリント範囲.rbn1_1.Checked = blnAll
+                gFrmプリント範囲.rbn1_2.Checked = Not blnAll
+                gFrmプリント範囲.txt日付From.Text = "2026/06/10"
+                gFrmプリント範囲.txt日付To.Text = "2026/06/30"
+                gFrmプリント範囲.CntFP.cntFkey_Down_Chk(12)
+            End Sub}
+        lst.AddRange(steps.Select(Function(s) OnGraph(s)))
+        lst.Add(OnGraph(Sub() gFrmグラフ.CntFP.cntFkey_Down_Chk(1)))
+        lst.Add(Sub() gFrmプリント範囲.CntFP.cntFkey_Down_Chk(1))
+        Run(lst)
+    End Sub
+
     Private Function fncReady(ByVal stepNext As Action, ByVal intRunning As Integer) As Boolean
         If gFrmプリント範囲 Is Nothing OrElse Not gFrmプリント範囲.Visible Then Return False
         If mGraphSteps.Contains(stepNext) Then Return gFrmグラフ.Visible And intRunning = 1  'under the F12 step only
