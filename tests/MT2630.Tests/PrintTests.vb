@@ -33,6 +33,13 @@ Public Class PrintTests
     End Function
 
     <Fact>
+    Public Sub F5_OpensThePreviewOfTheGraphScreen()
+        fncGraphKey(5)
+        Assert.Single(Dialogs)                                                  'the preview; F5 opens no other dialog
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub F7_WritesOnePagePdfHoldingTheGraphScreen()
         For Each strOld As String In IO.Directory.GetFiles("/tmp", "*_MT2630.PDF")  'the settings' PDF folder; no overwrite question
             IO.File.Delete(strOld)
