@@ -26,9 +26,7 @@ Public Class mFrmRptPrint
             MsgBox("画面イメージ（" & strFile & "）がありません。")
         Else
             mbytImage = System.IO.File.ReadAllBytes(strFile)
-            Using stm As New System.IO.MemoryStream(mbytImage)
-                mbmpImage = New Bitmap(stm)
-            End Using
+            mbmpImage = New Bitmap(New System.IO.MemoryStream(mbytImage))   'GDI+ reads the stream while the bitmap lives
             Select Case gintPrintType
                 Case 1                                                          '印刷プレビュー
                     Using dlg As New PrintPreviewDialog
