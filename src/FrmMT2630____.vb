@@ -284,8 +284,8 @@ Public Class FrmMT2630_グラフ
     End Sub
     ''' <summary>
     ''' Fills MSChart1 with rows mintStart..mintEND of gdtb数量 and shows or hides the paging buttons.
-    ''' mintEND - mintStart + 1 must equal mintX_Line_1, and both ends must lie within the table's
-    ''' rows.
+    ''' mintEND is set here to span mintX_Line_1 rows from mintStart, so mintX_Line_1 must not
+    ''' exceed the table's rows.
     ''' </summary>
     Private Sub subグラフ数量表示()
         Dim mＤｒｗ As DataRow
@@ -294,7 +294,11 @@ Public Class FrmMT2630_グラフ
 
         With (MSChart1)
             ' The row count is set first so the chart holds exactly one page. Chart rows are
-            ' numbered from 1, hence the separate counter mRtnCtr.
+            ' numbered from 1, hence the separate counter mRtnCtr. mintStart and mintEND are shared
+            ' by the four tabs, so the window another tab left is first fitted to this tab's width,
+            ' pulled back where it would run past the last row.
+            If mintStart + mintX_Line_1 > mintMax_Row Then mintStart = mintMax_Row - mintX_Line_1
+            mintEND = mintStart + mintX_Line_1 - 1
             .RowCount = mintX_Line_1
 
             txtScale_1.Text = Format(mintX_Line_1, "##0") '横スケール
@@ -453,9 +457,14 @@ Public Class FrmMT2630_グラフ
     End Sub
     Private Sub btnScale_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScale_1.Click
         Dim mintScale As Integer
-        ' The designer gives this box a range of 1 to 999, and only the upper bound is checked
-        ' here. A value above the row count is cut down to it, e.g. 30 with 24 rows gives 24.
-        mintScale = CInt(txtScale_1.Text)
+        ' The designer gives this box a range of 1 to 999. An empty box, text that is no whole
+        ' number, or a value below 1 changes nothing and gets the box's message, unless leaving the
+        ' box has just shown it. A value above the row count is cut down to it, e.g. 30 with 24
+        ' rows gives 24.
+        If Not Integer.TryParse(txtScale_1.Text, mintScale) OrElse mintScale < 1 Then
+            If txtScale_1.NnsErrValue = False Then MsgBox(txtScale_1.NnsMsg)
+            Exit Sub
+        End If
 
         If mintScale > mintMax_Row Then
             MsgBox("時間帯の最大数よりオーバーしています。最大数に設定します。")
@@ -546,7 +555,7 @@ Public Class FrmMT2630_グラフ
         End With
     End Sub
     ''' <summary>
-    ''' Same layout and preconditions as subグラフ数量表示, for gdtb粗利率 on MSChart4.
+    ''' Same layout and window fitting as subグラフ数量表示, for gdtb粗利率 on MSChart4.
     ''' </summary>
     Private Sub subグラフ粗利率表示()
         Dim mＤｒｗ As DataRow
@@ -554,6 +563,8 @@ Public Class FrmMT2630_グラフ
         Dim mRtnCtr As Integer
 
         With (MSChart4)
+            If mintStart + mintX_Line_4 > mintMax_Row Then mintStart = mintMax_Row - mintX_Line_4
+            mintEND = mintStart + mintX_Line_4 - 1
             .RowCount = mintX_Line_4
 
             txtScale_4.Text = Format(mintX_Line_4, "##0") '横スケール
@@ -702,7 +713,10 @@ Public Class FrmMT2630_グラフ
 
     Private Sub btnScale_4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScale_4.Click
         Dim mintScale As Integer
-        mintScale = CInt(txtScale_4.Text)
+        If Not Integer.TryParse(txtScale_4.Text, mintScale) OrElse mintScale < 1 Then
+            If txtScale_4.NnsErrValue = False Then MsgBox(txtScale_4.NnsMsg)
+            Exit Sub
+        End If
 
         ' Compares against the shared mintMax_Row, not necessarily this table's own count.
         If mintScale > mintMax_Row Then
@@ -784,7 +798,7 @@ Public Class FrmMT2630_グラフ
         End With
     End Sub
     ''' <summary>
-    ''' Same layout and preconditions as subグラフ数量表示, for gdtb粗利額 on MSChart3.
+    ''' Same layout and window fitting as subグラフ数量表示, for gdtb粗利額 on MSChart3.
     ''' </summary>
     Private Sub subグラフ粗利額表示()
         Dim mＤｒｗ As DataRow
@@ -792,6 +806,8 @@ Public Class FrmMT2630_グラフ
         Dim mRtnCtr As Integer
 
         With (MSChart3)
+            If mintStart + mintX_Line_3 > mintMax_Row Then mintStart = mintMax_Row - mintX_Line_3
+            mintEND = mintStart + mintX_Line_3 - 1
             .RowCount = mintX_Line_3
 
             txtScale_3.Text = Format(mintX_Line_3, "##0") '横スケール
@@ -939,7 +955,10 @@ Public Class FrmMT2630_グラフ
 
     Private Sub btnScale_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScale_3.Click
         Dim mintScale As Integer
-        mintScale = CInt(txtScale_3.Text)
+        If Not Integer.TryParse(txtScale_3.Text, mintScale) OrElse mintScale < 1 Then
+            If txtScale_3.NnsErrValue = False Then MsgBox(txtScale_3.NnsMsg)
+            Exit Sub
+        End If
 
         ' Compares against the shared mintMax_Row, not necessarily this table's own count.
         If mintScale > mintMax_Row Then
@@ -1020,7 +1039,7 @@ Public Class FrmMT2630_グラフ
         End With
     End Sub
     ''' <summary>
-    ''' Same layout and preconditions as subグラフ数量表示, for gdtb金額 on MSChart2.
+    ''' Same layout and window fitting as subグラフ数量表示, for gdtb金額 on MSChart2.
     ''' </summary>
     Private Sub subグラフ金額表示()
         Dim mＤｒｗ As DataRow
@@ -1028,6 +1047,8 @@ Public Class FrmMT2630_グラフ
         Dim mRtnCtr As Integer
 
         With (MSChart2)
+            If mintStart + mintX_Line_2 > mintMax_Row Then mintStart = mintMax_Row - mintX_Line_2
+            mintEND = mintStart + mintX_Line_2 - 1
             .RowCount = mintX_Line_2
 
             txtScale_2.Text = Format(mintX_Line_2, "##0") '横スケール
@@ -1177,7 +1198,10 @@ Public Class FrmMT2630_グラフ
 
     Private Sub btnScale_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScale_2.Click
         Dim mintScale As Integer
-        mintScale = CInt(txtScale_2.Text)
+        If Not Integer.TryParse(txtScale_2.Text, mintScale) OrElse mintScale < 1 Then
+            If txtScale_2.NnsErrValue = False Then MsgBox(txtScale_2.NnsMsg)
+            Exit Sub
+        End If
 
         ' Compares against the shared mintMax_Row, not necessarily this table's own count.
         If mintScale > mintMax_Row Then

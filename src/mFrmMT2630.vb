@@ -1296,6 +1296,7 @@ Public Class mFrmMT2630
                     Dim mFrmMT2630_設定 As New FrmMT2630_設定
                     With mFrmMT2630_設定
                         .ShowDialog()
+                        .Dispose()
                     End With
                     mFrmMT2630_設定 = Nothing
                     .CntFP.cntsubFP_Disp(1)
@@ -1424,6 +1425,7 @@ Public Class mFrmMT2630
             ' exist.
             bmp.Save("LOCALUSER\" & gobjCommDB.gstrUSER_ID & "\ScreenImage.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
         End If
+        bmp.Dispose()
     End Sub
 #End Region
 

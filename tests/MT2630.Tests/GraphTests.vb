@@ -44,6 +44,10 @@ Public Class GraphTests
                               gFrmグラフ.btnF_2.PerformClick() : see()
                               gFrmグラフ.btnR_2.PerformClick() : see()
                               gFrmグラフ.btnFF_2.PerformClick() : see()
+                              gFrmグラフ.TabCon.SelectedIndex = 0                  'tab 1, a page of 24, after tab 2 left rows 14..23
+                              gFrmグラフ.btnSort1_1.PerformClick()
+                              strSeen.Add(Labels(1).First() & ".." & Labels(1).Last())
+                              gFrmグラフ.TabCon.SelectedIndex = 1
                               gFrmグラフ.btnRR_2.PerformClick() : see()
                               gFrmグラフ.txtScale_2.Text = "30"
                               gFrmグラフ.btnScale_2.PerformClick()
@@ -51,9 +55,11 @@ Public Class GraphTests
                           Sub()
                               see()
                               strSeen.Add(gFrmグラフ.txtScale_2.Text)
+                              gFrmグラフ.txtScale_2.Text = ""
+                              gFrmグラフ.btnScale_2.PerformClick() : see()
                           End Sub)
-        Assert.Equal({"0-1..23-24 ", "0-1..9-10 >", "10-11..19-20 <>", "14-15..23-24 <", "4-5..13-14 <>", "14-15..23-24 <", "0-1..9-10 >", "0-1..23-24 ", "24"}, strSeen)
-        Assert.Equal({"時間帯の最大数よりオーバーしています。最大数に設定します。"}, Messages)
+        Assert.Equal({"0-1..23-24 ", "0-1..9-10 >", "10-11..19-20 <>", "14-15..23-24 <", "4-5..13-14 <>", "14-15..23-24 <", "0-1..23-24", "0-1..9-10 >", "0-1..23-24 ", "24", "0-1..23-24 "}, strSeen)
+        Assert.Equal({"時間帯の最大数よりオーバーしています。最大数に設定します。", "1-99 です。"}, Messages)
     End Sub
 
     <Fact>
