@@ -126,13 +126,11 @@ Public Class FrmMT2630_グラフ
 
 
     Private Sub FrmMT2630_グラフ_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        Dim mintficFunctionKey As Integer
         If e.KeyCode >= Keys.F1 And e.KeyCode <= Keys.F12 Then
             ' Keys.F1 is 112, so subtracting 111 maps F1..F12 to 1..12, the index the function-key
             ' panel uses; F5 (116) becomes 5. KeyPreview is set on the form, so these keys arrive
             ' here even when a child control has focus.
-            mintficFunctionKey = e.KeyCode - 111
-            CntFP.cntFkey_Down_Chk(mintficFunctionKey)
+            CntFP.cntFkey_Down_Chk(e.KeyCode - 111)
         End If
     End Sub
 
@@ -239,7 +237,6 @@ Public Class FrmMT2630_グラフ
         Dim uBrush As Brush
         Dim fBrush As Brush
         Dim uTabRect As Rectangle = e.Bounds
-        uTabRect = New Rectangle(uTabRect.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
         gStringFormat.Alignment = StringAlignment.Center
         gStringFormat.LineAlignment = StringAlignment.Center
 
@@ -355,9 +352,7 @@ Public Class FrmMT2630_グラフ
 
     End Sub
     Private Sub btnSort1_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort1_1.Click
-        Dim mstrSort As String
-        mstrSort = "TZONE"
-        Call sub数量順_Sort(mstrSort)
+        Call sub数量順_Sort("TZONE")
 
         ' The page window is not reset, so the same positions are redrawn over the re-sorted rows.
         Call subグラフ数量表示()
@@ -370,11 +365,9 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort2_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort2_1.Click
-        Dim mstrSort As String
         ' TZONE is the tie-breaker, so rows with equal DATA always come out in time-band order.
         ' The other sorts use it the same way.
-        mstrSort = "DATA DESC , TZONE"
-        Call sub数量順_Sort(mstrSort)
+        Call sub数量順_Sort("DATA DESC , TZONE")
 
         Call subグラフ数量表示()
 
@@ -386,9 +379,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort3_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort3_1.Click
-        Dim mstrSort As String
-        mstrSort = "DATA  , TZONE"
-        Call sub数量順_Sort(mstrSort)
+        Call sub数量順_Sort("DATA  , TZONE")
 
         Call subグラフ数量表示()
 
@@ -400,9 +391,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort4_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort4_1.Click
-        Dim mstrSort As String
-        mstrSort = "RITU DESC , TZONE"
-        Call sub数量順_Sort(mstrSort)
+        Call sub数量順_Sort("RITU DESC , TZONE")
 
         Call subグラフ数量表示()
 
@@ -414,9 +403,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort5_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort5_1.Click
-        Dim mstrSort As String
-        mstrSort = "RITU , TZONE"
-        Call sub数量順_Sort(mstrSort)
+        Call sub数量順_Sort("RITU , TZONE")
 
         Call subグラフ数量表示()
 
@@ -534,7 +521,7 @@ Public Class FrmMT2630_グラフ
 
 
     '------------------------------------------------------------------------------------------------
-    '①グラフ初期処理「売上粗利率」
+    '④グラフ初期処理「売上粗利率」
     Private Sub subグラフ粗利率_New()
 
         With (MSChart4)
@@ -616,9 +603,7 @@ Public Class FrmMT2630_グラフ
 
     End Sub
     Private Sub btnSort1_4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort1_4.Click
-        Dim mstrSort As String
-        mstrSort = "TZONE"
-        Call sub粗利率順_Sort(mstrSort)
+        Call sub粗利率順_Sort("TZONE")
 
         Call subグラフ粗利率表示()
 
@@ -630,9 +615,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort2_4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort2_4.Click
-        Dim mstrSort As String
-        mstrSort = "DATA DESC , TZONE"
-        Call sub粗利率順_Sort(mstrSort)
+        Call sub粗利率順_Sort("DATA DESC , TZONE")
 
         Call subグラフ粗利率表示()
 
@@ -643,9 +626,7 @@ Public Class FrmMT2630_グラフ
         btnSort5_4.ForeColor = Color.Black
     End Sub
     Private Sub btnSort3_4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort3_4.Click
-        Dim mstrSort As String
-        mstrSort = "DATA  , TZONE"
-        Call sub粗利率順_Sort(mstrSort)
+        Call sub粗利率順_Sort("DATA  , TZONE")
 
         Call subグラフ粗利率表示()
 
@@ -657,9 +638,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort4_4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort4_4.Click
-        Dim mstrSort As String
-        mstrSort = "RITU DESC , TZONE"
-        Call sub粗利率順_Sort(mstrSort)
+        Call sub粗利率順_Sort("RITU DESC , TZONE")
 
         Call subグラフ粗利率表示()
 
@@ -672,9 +651,7 @@ Public Class FrmMT2630_グラフ
 
     Private Sub btnSort5_4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort5_4.Click
 
-        Dim mstrSort As String
-        mstrSort = "RITU , TZONE"
-        Call sub粗利率順_Sort(mstrSort)
+        Call sub粗利率順_Sort("RITU , TZONE")
 
         Call subグラフ粗利率表示()
 
@@ -777,7 +754,7 @@ Public Class FrmMT2630_グラフ
 
 
     '------------------------------------------------------------------------------------------------
-    '①グラフ初期処理「売上粗利額」
+    '③グラフ初期処理「売上粗利額」
     Private Sub subグラフ粗利額_New()
 
         With (MSChart3)
@@ -861,9 +838,7 @@ Public Class FrmMT2630_グラフ
 
     End Sub
     Private Sub btnSort1_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort1_3.Click
-        Dim mstrSort As String
-        mstrSort = "TZONE"
-        Call sub粗利額順_Sort(mstrSort)
+        Call sub粗利額順_Sort("TZONE")
 
         Call subグラフ粗利額表示()
 
@@ -875,9 +850,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort2_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort2_3.Click
-        Dim mstrSort As String
-        mstrSort = "DATA DESC , TZONE"
-        Call sub粗利額順_Sort(mstrSort)
+        Call sub粗利額順_Sort("DATA DESC , TZONE")
 
         Call subグラフ粗利額表示()
 
@@ -888,9 +861,7 @@ Public Class FrmMT2630_グラフ
         btnSort5_3.ForeColor = Color.Black
     End Sub
     Private Sub btnSort3_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort3_3.Click
-        Dim mstrSort As String
-        mstrSort = "DATA  , TZONE"
-        Call sub粗利額順_Sort(mstrSort)
+        Call sub粗利額順_Sort("DATA  , TZONE")
 
         Call subグラフ粗利額表示()
 
@@ -902,9 +873,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort4_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort4_3.Click
-        Dim mstrSort As String
-        mstrSort = "RITU DESC , TZONE"
-        Call sub粗利額順_Sort(mstrSort)
+        Call sub粗利額順_Sort("RITU DESC , TZONE")
 
         Call subグラフ粗利額表示()
 
@@ -916,9 +885,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort5_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort5_3.Click
-        Dim mstrSort As String
-        mstrSort = "RITU , TZONE"
-        Call sub粗利額順_Sort(mstrSort)
+        Call sub粗利額順_Sort("RITU , TZONE")
 
         Call subグラフ粗利額表示()
 
@@ -1019,7 +986,7 @@ Public Class FrmMT2630_グラフ
 
 
     '------------------------------------------------------------------------------------------------
-    '①グラフ初期処理「売上金額」
+    '②グラフ初期処理「売上金額」
     Private Sub subグラフ金額_New()
 
         With (MSChart2)
@@ -1101,9 +1068,7 @@ Public Class FrmMT2630_グラフ
 
     End Sub
     Private Sub btnSort1_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort1_2.Click
-        Dim mstrSort As String
-        mstrSort = "TZONE"
-        Call sub金額順_Sort(mstrSort)
+        Call sub金額順_Sort("TZONE")
 
         Call subグラフ金額表示()
 
@@ -1115,9 +1080,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort2_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort2_2.Click
-        Dim mstrSort As String
-        mstrSort = "DATA DESC , TZONE"
-        Call sub金額順_Sort(mstrSort)
+        Call sub金額順_Sort("DATA DESC , TZONE")
 
         Call subグラフ金額表示()
 
@@ -1129,9 +1092,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort3_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort3_2.Click
-        Dim mstrSort As String
-        mstrSort = "DATA  , TZONE"
-        Call sub金額順_Sort(mstrSort)
+        Call sub金額順_Sort("DATA  , TZONE")
 
         Call subグラフ金額表示()
 
@@ -1143,9 +1104,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort4_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort4_2.Click
-        Dim mstrSort As String
-        mstrSort = "RITU DESC , TZONE"
-        Call sub金額順_Sort(mstrSort)
+        Call sub金額順_Sort("RITU DESC , TZONE")
 
         Call subグラフ金額表示()
 
@@ -1157,9 +1116,7 @@ Public Class FrmMT2630_グラフ
     End Sub
 
     Private Sub btnSort5_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort5_2.Click
-        Dim mstrSort As String
-        mstrSort = "RITU , TZONE"
-        Call sub金額順_Sort(mstrSort)
+        Call sub金額順_Sort("RITU , TZONE")
 
         Call subグラフ金額表示()
 
