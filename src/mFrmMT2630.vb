@@ -250,7 +250,7 @@ Public Class mFrmMT2630
     Private Const C_基本 As Integer = 0
     Private Const C_バラ As Integer = 1
 
-    Private Sub FrmMT2630_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub mFrmMT2630_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         ' Mono raises Shown even for a form that Load has closed.
         If Me.IsDisposed Then Exit Sub
         ' The graph screen and the range dialog raise the same event into one handler, so F-key
@@ -383,9 +383,9 @@ Public Class mFrmMT2630
             '
             .subFkey_Function()
             '
-            .gudtチェックボックス項目Data(1).mblnchkNm1_Chk = True
-            .gudtチェックボックス項目Data(1).mblnchkNm2_Chk = True
-            .gudtラジオボックス項目Data(1).mblnchkNm1_Chk = True
+            .gudtチェックボックス項目Data(C_チェック1).mblnchkNm1_Chk = True
+            .gudtチェックボックス項目Data(C_チェック1).mblnchkNm2_Chk = True
+            .gudtラジオボックス項目Data(C_ラジオ1).mblnchkNm1_Chk = True
             '                                            
             Call subCommand_処理()                            'ｺﾏﾝﾄﾞﾗｲﾝ設定
             ' ShowDialog blocks until the range dialog closes. The launcher then closes, which
@@ -403,16 +403,15 @@ Public Class mFrmMT2630
     ''' </summary>
     Private Sub subCommand_処理()
         With gFrmプリント範囲
-            Dim mintcnt As Integer = 2
-            If .gudtラジオボックス項目Data(mintcnt).mintFlag = 1 Then
+            If .gudtラジオボックス項目Data(C_ラジオ2).mintFlag = 1 Then
                 ' Comparing a String to Nothing with = is also true for an empty string, which is
                 ' what an empty command line leaves here.
                 If gudtCommandData(1).mstrConnand = Nothing Then
-                    .gudtラジオボックス項目Data(mintcnt).mblnchkNm6_Chk = True
+                    .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm6_Chk = True
                 ElseIf Not IsNumeric(gudtCommandData(1).mstrConnand) Then
-                    .gudtラジオボックス項目Data(mintcnt).mblnchkNm6_Chk = True
+                    .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm6_Chk = True
                 ElseIf CInt(gudtCommandData(1).mstrConnand) = 0 Then
-                    .gudtラジオボックス項目Data(mintcnt).mblnchkNm6_Chk = True
+                    .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm6_Chk = True
                 Else
                     ' CInt rounds a fractional string to the nearest even integer, so "2.5"
                     ' selects option 2. A numeric string beyond the Integer range throws
@@ -420,19 +419,19 @@ Public Class mFrmMT2630
                     Dim mintMonth As Integer = CInt(gudtCommandData(1).mstrConnand)
                     Select Case mintMonth
                         Case 1
-                            .gudtラジオボックス項目Data(mintcnt).mblnchkNm1_Chk = True
+                            .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm1_Chk = True
                         Case 2
-                            .gudtラジオボックス項目Data(mintcnt).mblnchkNm2_Chk = True
+                            .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm2_Chk = True
                         Case 3
-                            .gudtラジオボックス項目Data(mintcnt).mblnchkNm3_Chk = True
+                            .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm3_Chk = True
                         Case 4
-                            .gudtラジオボックス項目Data(mintcnt).mblnchkNm4_Chk = True
+                            .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm4_Chk = True
                         Case 5
-                            .gudtラジオボックス項目Data(mintcnt).mblnchkNm5_Chk = True
+                            .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm5_Chk = True
                         Case 6
-                            .gudtラジオボックス項目Data(mintcnt).mblnchkNm6_Chk = True
+                            .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm6_Chk = True
                         Case Else
-                            .gudtラジオボックス項目Data(mintcnt).mblnchkNm6_Chk = True
+                            .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm6_Chk = True
                     End Select
                 End If
             End If
@@ -555,7 +554,7 @@ Public Class mFrmMT2630
         mXml画面定義.Xml帳票ヘッダーC = "Dummy ,部門名称,前年対比,構成比　,前年対比,構成比　,前年対比,        ,構成比　,前年対比,構成比　,粗利予算対比,,,,,,,,,,,,,,,,,,,,,,,,,"
         mXml画面定義.Xml帳票ヘッダーD = "Dummy ,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,,"
 
-        ' A blank printer name is not copied into header slot 11 in FrmMT2630_Shown.
+        ' A blank printer name is not copied into header slot 11 in mFrmMT2630_Shown.
         mXml画面定義.Xmlプリンター = ""
         '***************************************
         Dim sw As New System.IO.StreamWriter(mstrXml画面定義_File, False, Shift_JIS)
@@ -1183,7 +1182,7 @@ Public Class mFrmMT2630
     Private Sub subデータ取得処理()
         '****************************************
         '並び順設定
-        Dim strSort As String = "TZONE " & ""
+        Dim strSort As String = "TZONE "
         '****************************************
         If gFrmプリント範囲.rbn2_1.Checked = True Then
             gintRbnFlag2 = 1
@@ -1437,12 +1436,10 @@ Public Class mFrmMT2630
     Private Sub sub集計明細_共通項目作成()
         '********************************************************************
         'パラメータの集計項目配列分クリア
-        Dim mintDataTableNo As Integer
         With gFrm集計明細
             .subPara_new()
 
-            mintDataTableNo = 1
-            .gintDataTableNo = mintDataTableNo
+            .gintDataTableNo = 1
             .gintBaraType = C_基本
             .gblnFrmDisp = True
             .gintTanaDate = 0
@@ -1614,7 +1611,6 @@ Public Class mFrmMT2630
         '*******************************************************
         'ＣＳＶ書出し処理
         gobjCommDB.pfcCSV_Write_Main()
-        Dim mstr保存Path名 As String = gobjCommDB.mstrCSV_Write_File_Name         'デスクトップの一般フォルダーパスとファイル名(フルパス)
         Dim mintsts As Integer = gobjCommDB.mintCSV_Write_Status                        'サブルーチン実行結果取り出し（再設定)
         Select Case mintsts
             Case 0                                                      '
@@ -1711,9 +1707,9 @@ Public Class mFrmMT2630
         gintDate_E = 0
         gintZDate_S = 0
         gintZDate_E = 0
-        Dim mdate4 As Date
-        Dim md1 As Date
-        Dim md2 As Date
+        Dim mdateZFrom As Date
+        Dim mdateFrom As Date
+        Dim mdateTo As Date
 
         ' Only period option 6 uses the To date. Every other option starts from the From date
         ' alone, and the date manager widens it to the week, month, quarter or year that contains
@@ -1721,19 +1717,19 @@ Public Class mFrmMT2630
         If gintRbnFlag2 = 6 Then
             ' The text is converted to Date implicitly using the current culture. Text that is not
             ' a date throws InvalidCastException.
-            md1 = gFrmプリント範囲.txt日付From.Text
-            md2 = gFrmプリント範囲.txt日付To.Text
+            mdateFrom = gFrmプリント範囲.txt日付From.Text
+            mdateTo = gFrmプリント範囲.txt日付To.Text
         Else
-            md1 = gFrmプリント範囲.txt日付From.Text
-            md2 = gFrmプリント範囲.txt日付From.Text
+            mdateFrom = gFrmプリント範囲.txt日付From.Text
+            mdateTo = gFrmプリント範囲.txt日付From.Text
         End If
 
-        Dim mdate3 As Date
+        Dim mdateZTo As Date
 
         ' AddYears(-1) keeps month and day, except that a leap day becomes the 28th of February of
         ' the prior year.
-        mdate4 = md1.AddYears(-1)
-        mdate3 = md2.AddYears(-1)
+        mdateZFrom = mdateFrom.AddYears(-1)
+        mdateZTo = mdateTo.AddYears(-1)
 
         '期間の取得
 
@@ -1744,8 +1740,8 @@ Public Class mFrmMT2630
             .mint期首 = gint期首
             .mint締日 = gint締日
 
-            .mintStartDate = Format(md1, "yyyyMMdd")
-            .mintEndDate = Format(md2, "yyyyMMdd")
+            .mintStartDate = Format(mdateFrom, "yyyyMMdd")
+            .mintEndDate = Format(mdateTo, "yyyyMMdd")
             '***************************************
             'マスタ期間ファンクション
             '***************************************
@@ -1775,10 +1771,10 @@ Public Class mFrmMT2630
                     gintDate_E = .mintEndDate
             End Select
 
-            ' In the prior-year pass, mdate4 and mdate3 are the current From and To moved back one
-            ' year.
-            .mintStartDate = Format(mdate4, "yyyyMMdd")
-            .mintEndDate = Format(mdate3, "yyyyMMdd")
+            ' In the prior-year pass, mdateZFrom and mdateZTo are the current From and To moved back
+            ' one year.
+            .mintStartDate = Format(mdateZFrom, "yyyyMMdd")
+            .mintEndDate = Format(mdateZTo, "yyyyMMdd")
             .Fnc日付範囲取得()
             .Fnc年月範囲取得()
 
