@@ -6,7 +6,6 @@ Public Module ModMT2630_Main
     Public gstrVER As String = ""                                   'VER
     Public gstrAPL_PATH As String = ""                              '実行フォルダー
     Public gstrPGMID As String = "MT2630"                           'プログラムID
-    Public gstrName As String = ""                                  'ユーザー名（ヘッダー）
     Public gHeaderTitle As String = ""                              '帳票タイトル
     Public gstrPrinterNm As String = ""                             'プリンター名
     Public gintPrintType As Integer = 0                             '1:表示 2:即印字 3:ＰＤＦ

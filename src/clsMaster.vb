@@ -119,7 +119,7 @@ Public Class clsSname
         For Each dRow As DataRow In dtbSname.Select("MAIN = 5")
             Dim mrowDATA As DataRow = dtbMain.NewRow
             mrowDATA.Item("TZONE") = dRow.Item("SUB")
-            mrowDATA.Item("TZONE_NM") = CStr(CDec(dRow.Item("VALUE1"))) & "-" & CStr(CDec(dRow.Item("VALUE2")))
+            mrowDATA.Item("TZONE_NM") = CStr(dRow.Item("VALUE1")) & "-" & CStr(dRow.Item("VALUE2"))
             dtbMain.Rows.Add(mrowDATA)
         Next
     End Sub
