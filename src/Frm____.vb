@@ -60,7 +60,7 @@ Public Class Frm集計明細
 
     Private Sub Frm集計明細_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         sub集計処理()
-        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+        Me.BeginInvoke(New MethodInvoker(Sub() Me.DialogResult = DialogResult.OK))
     End Sub
 
     ''' <summary>条件で集計して gudtOutTable_1 を作り直す</summary>

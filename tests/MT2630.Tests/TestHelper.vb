@@ -142,8 +142,7 @@ Public Module TestHelper
         AddHandler tmr.Tick, Sub()
                                  intTicks += 1
                                  Dim blnBusy As Boolean = fncDialogs_Answer()
-                                 If intTicks > 1500 Then                     'stuck: close everything
-                                     tmr.Stop()
+                                 If intTicks > 1500 Then                     'stuck: close everything, each tick
                                      For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToArray()
                                          f.Close()
                                      Next
