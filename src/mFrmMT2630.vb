@@ -1395,9 +1395,10 @@ Public Class mFrmMT2630
     Private Sub subScreenImage_Get()
 
         ' クリップボードに画面イメージをコピー
-        SendKeys.SendWait("%{PRTSC}")
+        If Type.GetType("Mono.Runtime") Is Nothing Then SendKeys.SendWait("%{PRTSC}")
         ' Alt+PrintScreen copies the active window to the clipboard, and SendWait returns after
-        ' the keys are processed.
+        ' the keys are processed. Under Mono no shell answers the keys, and sending them dies in
+        ' the X input method where a window manager gave the window the focus, so none are sent.
         Dim picture As System.Windows.Forms.IDataObject
         picture = System.Windows.Forms.Clipboard.GetDataObject()
         Dim bmp As Bitmap

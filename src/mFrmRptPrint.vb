@@ -41,7 +41,7 @@ Public Class mFrmRptPrint
             End Select
             mbmpImage.Dispose()
         End If
-        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+        Me.BeginInvoke(New MethodInvoker(Sub() Me.DialogResult = DialogResult.OK))
     End Sub
 
     Private Function fncDocument() As Printing.PrintDocument

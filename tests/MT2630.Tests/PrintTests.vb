@@ -63,6 +63,22 @@ Public Class PrintTests
     End Sub
 
     <Fact>
+    Public Sub F6_GraphActiveWithTheKeyFocus_PrintsAndComesBack()
+        'a window manager gives the graph the X focus and activates the print form late: the graph, modal itself, is active until its end call has run.
+        'No keys may reach the graph: under Mono they go through its X input method, which dies on them.
+        Dim strMsg As String = "", keys As New List(Of Keys)
+        AddHandler gFrmグラフ.KeyDown, Sub(s, e) keys.Add(e.KeyCode)
+        subGraph(3, True, Sub() subX_ActiveWindow(gFrmグラフ.Handle, True),
+                 Sub()
+                     gFrmグラフ.CntFP.cntFkey_Down_Chk(6)
+                     strMsg = gFrmグラフ.CntFP.mcntFPstrMsg
+                     subX_ActiveWindow(IntPtr.Zero)
+                 End Sub)
+        Assert.Equal("即印刷が終了しました。", strMsg)
+        Assert.Empty(keys)
+    End Sub
+
+    <Fact>
     Public Sub PrinterSetting_IsStoredInTheDefinitionFile()
         Dim strHeader As String = ""
         Run({Sub()

@@ -38,19 +38,6 @@ Public Class RunTests
         Assert.Equal({20260601, 20260630, 20250601, 20250630}, {gintDate_S, gintDate_E, gintZDate_S, gintZDate_E})
     End Sub
 
-    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
-    Private Declare Function XInternAtom Lib "libX11.so.6" (ByVal display As IntPtr, ByVal name As String, ByVal only As Boolean) As IntPtr
-    Private Declare Function XDefaultRootWindow Lib "libX11.so.6" (ByVal display As IntPtr) As IntPtr
-    Private Declare Function XChangeProperty Lib "libX11.so.6" (ByVal display As IntPtr, ByVal w As IntPtr, ByVal prop As IntPtr, ByVal type As IntPtr, ByVal format As Integer, ByVal mode As Integer, ByRef data As IntPtr, ByVal n As Integer) As Integer
-    Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
-
-    ' Sets the display's active window (type XA_WINDOW), as a window manager does
-    Private Sub subX_ActiveWindow(ByVal hwnd As IntPtr)
-        Dim dpy As IntPtr = XOpenDisplay(IntPtr.Zero)
-        XChangeProperty(dpy, XDefaultRootWindow(dpy), XInternAtom(dpy, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, hwnd, 1)
-        XCloseDisplay(dpy)
-    End Sub
-
     <Fact>
     Public Sub F12_RangeDialogStillActiveWhenAggregationEnds_GraphOpens()
         'a window manager activates the aggregation form late: the range dialog, modal itself, is active until its end call has run

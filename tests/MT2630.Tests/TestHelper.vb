@@ -111,6 +111,21 @@ Public Module TestHelper
         Return intRunning = 0 And Not gFrmグラフ.Visible
     End Function
 
+    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
+    Private Declare Function XInternAtom Lib "libX11.so.6" (ByVal display As IntPtr, ByVal name As String, ByVal only As Boolean) As IntPtr
+    Private Declare Function XDefaultRootWindow Lib "libX11.so.6" (ByVal display As IntPtr) As IntPtr
+    Private Declare Function XChangeProperty Lib "libX11.so.6" (ByVal display As IntPtr, ByVal w As IntPtr, ByVal prop As IntPtr, ByVal type As IntPtr, ByVal format As Integer, ByVal mode As Integer, ByRef data As IntPtr, ByVal n As Integer) As Integer
+    Private Declare Function XSetInputFocus Lib "libX11.so.6" (ByVal display As IntPtr, ByVal w As IntPtr, ByVal revert As Integer, ByVal time As IntPtr) As Integer
+    Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
+
+    ' Sets the display's active window (type XA_WINDOW), as a window manager does; blnFocus gives it the X input focus too
+    Public Sub subX_ActiveWindow(ByVal hwnd As IntPtr, Optional ByVal blnFocus As Boolean = False)
+        Dim dpy As IntPtr = XOpenDisplay(IntPtr.Zero)
+        XChangeProperty(dpy, XDefaultRootWindow(dpy), XInternAtom(dpy, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, hwnd, 1)
+        If blnFocus Then XSetInputFocus(dpy, hwnd, 2, IntPtr.Zero)     'RevertToParent, CurrentTime
+        XCloseDisplay(dpy)
+    End Sub
+
     Public Function Chart(ByVal intNo As Integer) As AxMSChart20Lib.AxMSChart
         Return CType(GetType(FrmMT2630_グラフ).GetField("_MSChart" & intNo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(gFrmグラフ), AxMSChart20Lib.AxMSChart)
     End Function
@@ -142,7 +157,8 @@ Public Module TestHelper
         AddHandler tmr.Tick, Sub()
                                  intTicks += 1
                                  Dim blnBusy As Boolean = fncDialogs_Answer()
-                                 If intTicks > 1500 Then                     'stuck: close everything, each tick
+                                 If intTicks > 1500 Then                     'stuck: no window held active, close everything, each tick
+                                     subX_ActiveWindow(IntPtr.Zero)
                                      For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToArray()
                                          f.Close()
                                      Next
